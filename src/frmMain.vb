@@ -7,6 +7,7 @@ Public Class frmMain
 	Dim WithEvents Updater As frmUpdater
 	Private Const ProgName As String = "AntiBrowser2"
 	Dim RunOnExit As String
+	Dim TASKFILE As String
 
 	Private Sub QuitToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles QuitToolStripMenuItem.Click
 		Me.Close()
