@@ -31,7 +31,7 @@ Namespace LibLorbetoWin
             Text = "About " & Application.ProductName
             ClientSize = New Size(360, 160)
             FormBorderStyle = FormBorderStyle.FixedDialog
-            StartPosition = FormStartPosition.CenterParent
+            StartPosition = FormStartPosition.CenterScreen
             MaximizeBox = False
             MinimizeBox = False
             Controls.Add(New Label With {.Dock = DockStyle.Fill, .TextAlign = ContentAlignment.MiddleCenter,

@@ -19,7 +19,7 @@ Namespace LibLorbetoWin
         Public Event Finished()
 
         Private ReadOnly AutoDownload As Boolean
-        Private ReadOnly txtDetails As New TextBox With {.Multiline = True, .ReadOnly = True, .Dock = DockStyle.Fill, .ScrollBars = ScrollBars.Vertical}
+        Private ReadOnly txtDetails As New TextBox With {.Multiline = True, .ReadOnly = True, .Dock = DockStyle.Fill, .ScrollBars = ScrollBars.Vertical, .TabStop = False}
         Private WithEvents cmdDownload As New Button With {.Text = "Download", .Dock = DockStyle.Bottom, .Height = 40}
         Private DownloadUrl, SaveFolder, UpdFilename As String
 
