@@ -50,10 +50,8 @@ Namespace LibLorbetoWin
             End Get
         End Property
 
-        ''' <summary>Compares version numbers, a missing part counting as 0.</summary>
         Public Shared Function IsNewer(ByVal Latest As String, ByVal Current As String) As Boolean
-            Dim Full = Function(v As Version) New Version(v.Major, v.Minor, Math.Max(v.Build, 0), Math.Max(v.Revision, 0))
-            Return Full(Version.Parse(Latest)) > Full(Version.Parse(Current))
+            Return Version.Parse(Latest) > Version.Parse(Current)
         End Function
 
         Public Sub CheckForUpdate(ByVal SuppressForm As Boolean, ByVal LatestUrl As String, ByVal DetailsUrl As String, ByVal UpdFilename As String,

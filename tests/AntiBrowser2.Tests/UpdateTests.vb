@@ -5,33 +5,20 @@ Imports LibLorbetoWin
 ''' must be served on 127.0.0.1:8000.</summary>
 Public Class UpdateTests
 
-    Private Shared Sub Download()
-        Application.OpenForms.OfType(Of frmUpdater)().Single(Function(u) u.Visible).Controls.OfType(Of Button)().Single().PerformClick()
-    End Sub
-
-    <Fact>
-    Sub CheckForUpdateDownloadsTheInstallerThatRunsAtTheEnd()
+    <Theory>
+    <InlineData(False, "2.1.0", "AntiBrowser2Upd.exe")>
+    <InlineData(True, "2.2.0", "AntiBrowser2BetaUpd.exe")>
+    Sub CheckForUpdateDownloadsTheInstallerThatRunsAtTheEnd(Beta As Boolean, Latest As String, Installer As String)
         Dim Data As String = NewDataFolder()
         WithForm(Sub(f)
-                     f.CheckForUpdateToolStripMenuItem.PerformClick()
-                     Assert.Equal("AntiBrowser2 2.1.0 is available. Click here for details.", f.tsbStatus.Text)
-                     Download()
+                     If Beta Then f.CheckForBetaVersionToolStripMenuItem.PerformClick() Else f.CheckForUpdateToolStripMenuItem.PerformClick()
+                     Assert.Equal("AntiBrowser2 " & Latest & " is available. Click here for details.", f.tsbStatus.Text)
+                     Application.OpenForms.OfType(Of frmUpdater)().Single(Function(u) u.Visible).Controls.OfType(Of Button)().Single().PerformClick()
                      f.cmdCancel.PerformClick()
                  End Sub)
-        Dim Installer As String = Path.Combine(Data, "AntiBrowser2Upd.exe")
+        Installer = Path.Combine(Data, Installer)
         Assert.True(File.Exists(Installer))
         Assert.Contains("Running " & Installer, File.ReadAllText(Path.Combine(Data, "log.txt")))
-    End Sub
-
-    <Fact>
-    Sub CheckForBetaVersionUsesTheBetaChannel()
-        Dim Data As String = NewDataFolder()
-        WithForm(Sub(f)
-                     f.CheckForBetaVersionToolStripMenuItem.PerformClick()
-                     Assert.Equal("AntiBrowser2 2.2.0 is available. Click here for details.", f.tsbStatus.Text)
-                     Download()
-                 End Sub)
-        Assert.True(File.Exists(Path.Combine(Data, "AntiBrowser2BetaUpd.exe")))
     End Sub
 
     <Theory>
@@ -50,7 +37,7 @@ Public Class UpdateTests
 
     <Theory>
     <InlineData("2.1.0", True)>
-    <InlineData("2.0.0", False)>
+    <InlineData("2.0.0.0", False)>
     <InlineData("1.9.9.9", False)>
     Sub SiteVersionCountsOnlyWhenNewer(Latest As String, Newer As Boolean)
         Assert.Equal(Newer, frmUpdater.IsNewer(Latest, "2.0.0.0"))
