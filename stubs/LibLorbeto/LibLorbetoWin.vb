@@ -35,8 +35,7 @@ Namespace LibLorbetoWin
             MaximizeBox = False
             MinimizeBox = False
             Controls.Add(New Label With {.Dock = DockStyle.Fill, .TextAlign = ContentAlignment.MiddleCenter,
-                .Text = Application.ProductName & vbCrLf & "Version " & Info.GetName().Version.ToString() & vbCrLf &
-                    If(Copyright Is Nothing, "", Copyright.Copyright)})
+                .Text = Application.ProductName & vbCrLf & "Version " & Info.GetName().Version.ToString() & vbCrLf & Copyright.Copyright})
             Controls.Add(OK)
             AcceptButton = OK
         End Sub

@@ -1,5 +1,4 @@
 Imports System.Reflection
-Imports LibLorbetoWin
 
 ' The tests share the process's environment and the program's settings, so they run one by one.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
