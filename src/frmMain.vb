@@ -189,6 +189,7 @@ L0:     cLog.AddAction(Err.Description, System.Reflection.MethodInfo.GetCurrentM
         Dim AboutDlg As LibLorbetoWin.frmAbout
         AboutDlg = New LibLorbetoWin.frmAbout
         AboutDlg.ShowDialog()
+        AboutDlg.Dispose()
 
     End Sub
 
@@ -246,7 +247,7 @@ L0:     cLog.AddAction(Err.Description, System.Reflection.MethodInfo.GetCurrentM
         MsgBox("To use AntiBrowser:" & vbCrLf &
                     "Right-click the desktop or start menu shortcut to your regular web browser" & vbCrLf &
                     "Click Properties" & vbCrLf &
-                    "Change the 'Target' field to " & cText.AddDoubleQuotes(System.IO.Path.Combine(CurDir, LibLorbetoWin.App.App.ExeName)))
+                    "Change the 'Target' field to " & cText.AddDoubleQuotes(System.IO.Path.Combine(Application.StartupPath, LibLorbetoWin.App.App.ExeName)))
     End Sub
 
     Private Sub txtTasks_LinkClicked(sender As Object, e As LinkClickedEventArgs) Handles txtTasks.LinkClicked
