@@ -119,7 +119,7 @@ Public Class frmMain
 
     Private Sub TimerUpdate_Tick(eventSender As System.Object, eventArgs As System.EventArgs) Handles TimerUpdate.Tick
 
-        On Error GoTo L0
+        On Error GoTo ErrorHandler
         ' The designer sets a 5000 ms interval, and disabling here makes the check happen once, 5
         ' s after load.
         TimerUpdate.Enabled = False
@@ -132,7 +132,7 @@ Public Class frmMain
         End If
         Exit Sub
 
-L0:     cLog.AddAction(Err.Description, System.Reflection.MethodInfo.GetCurrentMethod)
+ErrorHandler: cLog.AddAction(Err.Description, System.Reflection.MethodInfo.GetCurrentMethod)
         Resume Next
 
     End Sub
